@@ -77,7 +77,7 @@ Public Class config
         ' si le chemin est dans le registre, alors la case est cochée dans les paramètres,
         ' sinon on renvoit un "" qui ne sera donc pas égal => si ergal (pas de raccourci), on vérifie en analysant la clé registre,
         ' et si diff (raccourci OK pour le démarrage), on coche sans autre lecture de registre.
-        If My.Computer.Registry.GetValue("HKEY_Current_User\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then box_autostart.Checked = True
+        If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then box_autostart.Checked = True
         ' infobulles
         lien.SetToolTip(Me.logo, info_logo)
         infobulle_delai.SetToolTip(Me.lbl_delai, info_delai)
@@ -116,9 +116,9 @@ Public Class config
         My.Settings.Save()
         ' Autostart is stored only as the Run registry value holding the executable path.
         If box_autostart.Checked = True Then
-            My.Computer.Registry.SetValue("HKEY_Current_User\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", Application.ExecutablePath)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", Application.ExecutablePath)
         Else
-            If My.Computer.Registry.GetValue("HKEY_Current_User\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then
+            If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then
                 With My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
                     .DeleteValue("FlipCorner")
                     .Close()
@@ -145,7 +145,7 @@ Public Class config
         bas_gauche.Checked = My.Settings.bg
         barre_delai.Value = My.Settings.delai
         barre_zone.Value = My.Settings.zone
-        If My.Computer.Registry.GetValue("HKEY_Current_User\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then
+        If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then
             box_autostart.Checked = True
         Else
             box_autostart.Checked = False
@@ -159,7 +159,7 @@ Public Class config
         ' si le chemin est dans le registre, alors la case est cochée dans les paramètres,
         ' sinon on renvoit un "" qui ne sera donc pas égal => si ergal (pas de raccourci), on vérifie en analysant la clé registre,
         ' et si diff (raccourci OK pour le démarrage), on coche sans autre lecture de registre.
-        If My.Computer.Registry.GetValue("HKEY_Current_User\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then
+        If My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "FlipCorner", "") <> "" Then
             box_autostart.Checked = True
         Else
             box_autostart.Checked = False
