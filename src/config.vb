@@ -228,6 +228,7 @@ Public Class config
         Me.Visible = True
     End Sub
     Private Sub menu_quitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_quitter.Click
+        notification.Dispose()
         End
     End Sub
     ''' <summary>
@@ -241,6 +242,7 @@ Public Class config
         afficheur.Enabled = False
     End Sub
     Private Sub bt_quitter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_quitter.Click
+        notification.Dispose()
         Me.Dispose()
     End Sub
     ''' <summary>
