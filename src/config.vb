@@ -7,9 +7,9 @@ Public Class config
 #End Region
 
 #Region "Params"
-    Private Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Long, _
+    Private Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As IntPtr, _
           ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, _
-          ByVal lpDirectory As String, ByVal nShowCmd As Long) As Long
+          ByVal lpDirectory As String, ByVal nShowCmd As Integer) As IntPtr
     ''' <summary>
     ''' False from a flip until the pointer leaves all checked corners.
     ''' </summary>
