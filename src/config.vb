@@ -94,6 +94,7 @@ Public Class config
         If My.Settings.premier_lancement = True Then
             notification.ShowBalloonTip(10000, info_lancement_titre, info_lancement, ToolTipIcon.Info)
             My.Settings.premier_lancement = False
+            My.Settings.Save()
         End If
     End Sub
     Private Sub barre_zone_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles barre_zone.ValueChanged
