@@ -35,7 +35,7 @@ Partial Class config
         Me.notification = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.menu_notification = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.menu_configurer = New System.Windows.Forms.ToolStripMenuItem()
-        Me.trenteminutes = New System.Windows.Forms.ToolStripMenuItem()
+        Me.menu_desactiver = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.menu_quitter = New System.Windows.Forms.ToolStripMenuItem()
         Me.lien = New System.Windows.Forms.ToolTip(Me.components)
@@ -137,7 +137,7 @@ Partial Class config
         '
         'menu_notification
         '
-        Me.menu_notification.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menu_configurer, Me.trenteminutes, Me.ToolStripSeparator1, Me.menu_quitter})
+        Me.menu_notification.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menu_configurer, Me.menu_desactiver, Me.ToolStripSeparator1, Me.menu_quitter})
         Me.menu_notification.Name = "menu_notification"
         Me.menu_notification.Size = New System.Drawing.Size(218, 98)
         '
@@ -147,12 +147,12 @@ Partial Class config
         Me.menu_configurer.Size = New System.Drawing.Size(217, 22)
         Me.menu_configurer.Text = "Configurer..."
         '
-        'trenteminutes
+        'menu_desactiver
         '
-        Me.trenteminutes.CheckOnClick = True
-        Me.trenteminutes.Name = "trenteminutes"
-        Me.trenteminutes.Size = New System.Drawing.Size(217, 22)
-        Me.trenteminutes.Text = "Désactiver pendant 1 heure"
+        Me.menu_desactiver.CheckOnClick = True
+        Me.menu_desactiver.Name = "menu_desactiver"
+        Me.menu_desactiver.Size = New System.Drawing.Size(217, 22)
+        Me.menu_desactiver.Text = "Désactiver pendant 1 heure"
         '
         'ToolStripSeparator1
         '
@@ -302,7 +302,7 @@ Partial Class config
     Friend WithEvents bt_quitter As System.Windows.Forms.Button
     Friend WithEvents infobulle_description As System.Windows.Forms.ToolTip
     Friend WithEvents box_autostart As System.Windows.Forms.CheckBox
-    Friend WithEvents trenteminutes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menu_desactiver As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents desactivation_temp As System.Windows.Forms.Timer
 
 End Class

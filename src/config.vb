@@ -54,7 +54,7 @@ Public Class config
             zone_reaction = "Reaction area: "
             zone_delai = "Activation delay:"
             'autres
-            trenteminutes.Text = "Disable FlipCorner during 1 hour"
+            menu_desactiver.Text = "Disable FlipCorner during 1 hour"
         End If
         'Vérifie si l'OS est compatible (pas de Aero avant Vista)
         If Environment.OSVersion.Version.Major < 6 Then
@@ -173,7 +173,7 @@ Public Class config
     ''' counts.
     ''' </summary>
     Private Sub verification_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles verification.Tick
-        ' This check is needed because trenteminutes_Click and desactivation_temp_Tick can enable
+        ' This check is needed because menu_desactiver_Click and desactivation_temp_Tick can enable
         ' verification while the window is shown.
         If Me.Visible = True Then
         Else
@@ -250,10 +250,10 @@ Public Class config
     ''' CheckOnClick has already toggled Checked. Unchecking ends the pause early and stops the
     ''' one-hour timer.
     ''' </summary>
-    Private Sub trenteminutes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trenteminutes.Click
-        inactif = trenteminutes.Checked
-        desactivation_temp.Enabled = trenteminutes.Checked
-        verification.Enabled = Not trenteminutes.Checked
+    Private Sub menu_desactiver_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_desactiver.Click
+        inactif = menu_desactiver.Checked
+        desactivation_temp.Enabled = menu_desactiver.Checked
+        verification.Enabled = Not menu_desactiver.Checked
     End Sub
     ''' <summary>
     ''' Fires once, 3600000 ms (one hour) after the pause started, and clears every trace of it.
@@ -261,7 +261,7 @@ Public Class config
     Private Sub desactivation_temp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles desactivation_temp.Tick
         inactif = False
         desactivation_temp.Enabled = False
-        trenteminutes.Checked = False
+        menu_desactiver.Checked = False
         verification.Enabled = True
     End Sub
 End Class
