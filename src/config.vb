@@ -178,14 +178,14 @@ Public Class config
         If Me.Visible = True Then
         Else
             'création du rectangle True si le pointeur est dans le coin de l'écran sélectionné
-            Dim interdit = (haut_gauche.Checked And MousePosition.X < barre_zone.Value And MousePosition.Y < barre_zone.Value) Or _
+            Dim dans_coin = (haut_gauche.Checked And MousePosition.X < barre_zone.Value And MousePosition.Y < barre_zone.Value) Or _
                 (haut_droit.Checked And MousePosition.X > My.Computer.Screen.Bounds.Right - barre_zone.Value - 1 And MousePosition.Y < barre_zone.Value) Or _
                 (bas_gauche.Checked And MousePosition.X < barre_zone.Value And (MousePosition.Y > My.Computer.Screen.Bounds.Bottom - barre_zone.Value - 1)) Or _
                 (bas_droit.Checked And MousePosition.X > My.Computer.Screen.Bounds.Right - barre_zone.Value - 1 And (MousePosition.Y > My.Computer.Screen.Bounds.Bottom - barre_zone.Value - 1))
             ' Entering a corner starts validation once. Leaving before it ticks cancels the flip.
             ' After a flip, autorisation stays False until the pointer leaves every checked
             ' corner, so resting in a corner fires only once.
-            If interdit = True Then
+            If dans_coin = True Then
                 ' Vérifie si l'action doit avoir lieu ou non et si la validation est déjà en cours
                 If validation.Enabled = False And autorisation = True Then
                     ' A Timer interval must be above zero, so a delay of 0 becomes 1 ms. Otherwise
