@@ -156,7 +156,7 @@ Public Class config
     End Sub
     Private Sub config_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         ' Quand la fenêtre de config est visible, l'application est désactivée pour lui laisser le plus la place
-        verification.Enabled = Not Me.Visible AndAlso Not CBool(inactif)
+        verification.Enabled = Not Me.Visible AndAlso Not inactif
         ' si le chemin est dans le registre, alors la case est cochée dans les paramètres,
         ' sinon on renvoit un "" qui ne sera donc pas égal => si ergal (pas de raccourci), on vérifie en analysant la clé registre,
         ' et si diff (raccourci OK pour le démarrage), on coche sans autre lecture de registre.
